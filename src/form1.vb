@@ -872,15 +872,15 @@ Public Class form1
     End Sub
 
     ''' <summary>
-    ''' Returns how far dFlowRate lies from dFirstVal toward dSecondVal. Example: a flow of 175
-    ''' between 150 and 200 gives 0.5. It reads the form field dFlowRate, so it must be called after
-    ''' that field holds the flow in GPM. When dSecondVal is 0, the function returns the default
-    ''' value 0.
+    ''' Returns the weight of the dFirstVal flow's curve, which grows as dFlowRate nears dFirstVal.
+    ''' Example: a flow of 160 between 150 and 200 gives 0.8. It reads the form field dFlowRate, so
+    ''' it must be called after that field holds the flow in GPM. When dSecondVal is 0, the function
+    ''' returns the default value 0.
     ''' </summary>
     Private Function fGetInterpPercent(ByVal dFirstVal As Double, ByVal dSecondVal As Double) As Double
 
         If dSecondVal <> 0 Then
-            fGetInterpPercent = (dFlowRate - dFirstVal) / (dSecondVal - dFirstVal)
+            fGetInterpPercent = (dSecondVal - dFlowRate) / (dSecondVal - dFirstVal)
         End If
 
     End Function
