@@ -176,7 +176,7 @@ Public Class form1
 
                 Case 5
                     If btnMetric.Checked() = True Then
-                        MsgBox("Flow Rate Value must be between 189 and 1892 LPM")
+                        MsgBox("Flow Rate Value must be between 190 and 1892 LPM")
                         tbFlowRate.Focus()
                         tbFlowRate.SelectAll()
                         Exit Sub
@@ -235,10 +235,11 @@ Public Class form1
             ' (175 - 150) * (61.5 - 46.5) / 50 + 46.5 = 54 PSI.
             Select Case dSIP_text
 
-                ' The upper bound sits just below the next table pressure, so an exact 150 falls
-                ' into the next case and uses that row's values directly. A static pressure of
-                ' exactly 100 never reaches here because validation rejects it.
-                Case _100PSI_Array(0) To _150PSI_Array(0) * 0.99999 'above 100 PSI less than 150 PSI'
+                ' The upper bound is the next table pressure. Select Case takes the first case that
+                ' matches, so an exact 150 ends this band, where the interpolation gives that row's
+                ' values. A static pressure of exactly 100 never reaches here because validation
+                ' rejects it.
+                Case _100PSI_Array(0) To _150PSI_Array(0) 'above 100 PSI up to 150 PSI'
 
                     dDropS50 = (dSIP_text - _100PSI_Array(0)) * (_150PSI_Array(1) - _100PSI_Array(1)) / 50 + _100PSI_Array(1)
                     dDropS100 = (dSIP_text - _100PSI_Array(0)) * (_150PSI_Array(2) - _100PSI_Array(2)) / 50 + _100PSI_Array(2)
@@ -246,7 +247,7 @@ Public Class form1
                     dDropS200 = (dSIP_text - _100PSI_Array(0)) * (_150PSI_Array(4) - _100PSI_Array(4)) / 50 + _100PSI_Array(4)
                     dDropS250 = (dSIP_text - _100PSI_Array(0)) * (_150PSI_Array(5) - _100PSI_Array(5)) / 50 + _100PSI_Array(5)
 
-                Case _150PSI_Array(0) To _200PSI_Array(0) * 0.99999 'above 150 PSI less than 200 PSI'
+                Case _150PSI_Array(0) To _200PSI_Array(0) 'above 150 PSI up to 200 PSI'
 
                     dDropS50 = (dSIP_text - _150PSI_Array(0)) * (_200PSI_Array(1) - _150PSI_Array(1)) / 50 + _150PSI_Array(1)
                     dDropS100 = (dSIP_text - _150PSI_Array(0)) * (_200PSI_Array(2) - _150PSI_Array(2)) / 50 + _150PSI_Array(2)
@@ -254,21 +255,21 @@ Public Class form1
                     dDropS200 = (dSIP_text - _150PSI_Array(0)) * (_200PSI_Array(4) - _150PSI_Array(4)) / 50 + _150PSI_Array(4)
                     dDropS250 = (dSIP_text - _150PSI_Array(0)) * (_200PSI_Array(5) - _150PSI_Array(5)) / 50 + _150PSI_Array(5)
 
-                Case _200PSI_Array(0) To _250PSI_Array(0) * 0.99999 'above 200 PSI less than 250 PSI'
+                Case _200PSI_Array(0) To _250PSI_Array(0) 'above 200 PSI up to 250 PSI'
                     dDropS50 = (dSIP_text - _200PSI_Array(0)) * (_250PSI_Array(1) - _200PSI_Array(1)) / 50 + _200PSI_Array(1)
                     dDropS100 = (dSIP_text - _200PSI_Array(0)) * (_250PSI_Array(2) - _200PSI_Array(2)) / 50 + _200PSI_Array(2)
                     dDropS150 = (dSIP_text - _200PSI_Array(0)) * (_250PSI_Array(3) - _200PSI_Array(3)) / 50 + _200PSI_Array(3)
                     dDropS200 = (dSIP_text - _200PSI_Array(0)) * (_250PSI_Array(4) - _200PSI_Array(4)) / 50 + _200PSI_Array(4)
                     dDropS250 = (dSIP_text - _200PSI_Array(0)) * (_250PSI_Array(5) - _200PSI_Array(5)) / 50 + _200PSI_Array(5)
 
-                Case _250PSI_Array(0) To _300PSI_Array(0) * 0.99999 'above 250 PSI less than 300 PSI'
+                Case _250PSI_Array(0) To _300PSI_Array(0) 'above 250 PSI up to 300 PSI'
                     dDropS50 = (dSIP_text - _250PSI_Array(0)) * (_300PSI_Array(1) - _250PSI_Array(1)) / 50 + _250PSI_Array(1)
                     dDropS100 = (dSIP_text - _250PSI_Array(0)) * (_300PSI_Array(2) - _250PSI_Array(2)) / 50 + _250PSI_Array(2)
                     dDropS150 = (dSIP_text - _250PSI_Array(0)) * (_300PSI_Array(3) - _250PSI_Array(3)) / 50 + _250PSI_Array(3)
                     dDropS200 = (dSIP_text - _250PSI_Array(0)) * (_300PSI_Array(4) - _250PSI_Array(4)) / 50 + _250PSI_Array(4)
                     dDropS250 = (dSIP_text - _250PSI_Array(0)) * (_300PSI_Array(5) - _250PSI_Array(5)) / 50 + _250PSI_Array(5)
 
-                Case _300PSI_Array(0) To _350PSI_Array(0) * 0.99999 'above 300 PSI less than 350 PSI'
+                Case _300PSI_Array(0) To _350PSI_Array(0) 'above 300 PSI up to 350 PSI'
                     dDropS50 = (dSIP_text - _300PSI_Array(0)) * (_350PSI_Array(1) - _300PSI_Array(1)) / 50 + _300PSI_Array(1)
                     dDropS100 = (dSIP_text - _300PSI_Array(0)) * (_350PSI_Array(2) - _300PSI_Array(2)) / 50 + _300PSI_Array(2)
                     dDropS150 = (dSIP_text - _300PSI_Array(0)) * (_350PSI_Array(3) - _300PSI_Array(3)) / 50 + _300PSI_Array(3)
@@ -383,9 +384,10 @@ Public Class form1
                     ' add up to 1.
                     Case Else
                         Select Case dFlowRate
-                            ' Each band stops just short of the next table flow, and an exact
-                            ' table flow has already been caught by the cases above.
-                            Case _50GPM To _100GPM - 0.001
+                            ' Each band runs up to the next table flow, so a flow just below it,
+                            ' such as 378.54 LPM = 99.9997 GPM, still gets a band. An exact table
+                            ' flow has already been caught by the cases above.
+                            Case _50GPM To _100GPM
                                 dFlowPercent = fGetInterpPercent(50, 100)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -396,7 +398,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 26.816) / 0.0135 * dFlowPercent) + (Log((dRIP_Text) / 28.438) / 0.0136 * dFlowPercent2)
 
-                            Case _100GPM To _150GPM - 0.0015
+                            Case _100GPM To _150GPM
                                 dFlowPercent = fGetInterpPercent(100, 150)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -407,7 +409,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 28.438) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 30.284) / 0.0136 * dFlowPercent2)
 
-                            Case _150GPM To _200GPM - 0.002
+                            Case _150GPM To _200GPM
                                 dFlowPercent = fGetInterpPercent(150, 200)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -419,7 +421,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 30.284) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 33.731) / 0.0136 * dFlowPercent2)
 
 
-                            Case _200GPM To _250GPM - 0.0025
+                            Case _200GPM To _250GPM
                                 dFlowPercent = fGetInterpPercent(200, 250)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -431,7 +433,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 33.731) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 37.576) / 0.0136 * dFlowPercent2)
 
 
-                            Case _250GPM To _300GPM - 0.003
+                            Case _250GPM To _300GPM
                                 dFlowPercent = fGetInterpPercent(250, 300)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -442,7 +444,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 37.576) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 46.255) / 0.0126 * dFlowPercent2)
 
-                            Case _300GPM To _350GPM - 0.0035
+                            Case _300GPM To _350GPM
                                 dFlowPercent = fGetInterpPercent(300, 350)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -453,7 +455,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 46.255) / 0.0126 * dFlowPercent) + (Log((dRIP_Text) / 55.599) / 0.0117 * dFlowPercent2)
 
-                            Case _350GPM To _400GPM - 0.004
+                            Case _350GPM To _400GPM
                                 dFlowPercent = fGetInterpPercent(350, 400)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -465,7 +467,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 55.599) / 0.0117 * dFlowPercent) + (Log((dRIP_Text) / 61.046) / 0.012 * dFlowPercent2)
 
-                            Case _400GPM To _450GPM - 0.0045
+                            Case _400GPM To _450GPM
                                 dFlowPercent = fGetInterpPercent(400, 450)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -496,7 +498,7 @@ Public Class form1
             End If
 
 
-            If cmbValveBodyStyle.Text Is "URFA-20S-2.5 (IN-LINE BODY)" Then
+            If cmbValveBodyStyle.Text = "URFA-20S-2.5 (IN-LINE BODY)" Then
                 Select Case dFlowRate
                     Case _50GPM
                         dDropR50 = (dRIP_Text - 5.633) / 3.4366
@@ -574,7 +576,7 @@ Public Class form1
 
                     Case Else
                         Select Case dFlowRate
-                            Case _50GPM To _100GPM - 0.001
+                            Case _50GPM To _100GPM
                                 dFlowPercent = fGetInterpPercent(50, 100)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 5.633) / 3.4366 * dFlowPercent) + ((dRIP_Text - 7.806) / 3.4891 * dFlowPercent2)
@@ -583,7 +585,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 28.792)) / 0.0158 * dFlowPercent) + (Log((dRIP_Text / 32.368)) / 0.0153 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 25.379)) / 0.0142 * dFlowPercent) + (Log((dRIP_Text / 28.504)) / 0.0137 * dFlowPercent2)
 
-                            Case _100GPM To _150GPM - 0.0015
+                            Case _100GPM To _150GPM
                                 dFlowPercent = fGetInterpPercent(100, 150)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 7.806) / 3.4891 * dFlowPercent) + ((dRIP_Text - 10.156) / 3.5414 * dFlowPercent2)
@@ -592,7 +594,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 32.368)) / 0.0153 * dFlowPercent) + (Log((dRIP_Text / 36.179)) / 0.0148 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 28.504)) / 0.0137 * dFlowPercent) + (Log((dRIP_Text / 31.799)) / 0.0133 * dFlowPercent2)
 
-                            Case _150GPM To _200GPM - 0.002
+                            Case _150GPM To _200GPM
                                 dFlowPercent = fGetInterpPercent(150, 200)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 10.156) / 3.5414 * dFlowPercent) + ((dRIP_Text - 14.651) / 3.544 * dFlowPercent2)
@@ -601,7 +603,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 36.179)) / 0.0148 * dFlowPercent) + (Log((dRIP_Text / 41.61)) / 0.0142 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 31.799)) / 0.0133 * dFlowPercent) + (Log((dRIP_Text / 34.771)) / 0.0134 * dFlowPercent2)
 
-                            Case _200GPM To _250GPM - 0.0025
+                            Case _200GPM To _250GPM
                                 dFlowPercent = fGetInterpPercent(200, 250)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 14.651) / 3.544 * dFlowPercent) + ((dRIP_Text - 20.045) / 3.5285 * dFlowPercent2)
@@ -610,7 +612,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 41.61)) / 0.0142 * dFlowPercent) + (Log((dRIP_Text / 47.338)) / 0.0135 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 34.771)) / 0.0134 * dFlowPercent) + (Log((dRIP_Text / 38.08)) / 0.0134 * dFlowPercent2)
 
-                            Case _250GPM To _300GPM - 0.003
+                            Case _250GPM To _300GPM
                                 dFlowPercent = fGetInterpPercent(250, 300)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 20.045) / 3.5285 * dFlowPercent) + ((dRIP_Text - 39.032) / 3.3659 * dFlowPercent2)
@@ -620,7 +622,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 47.338)) / 0.0135 * dFlowPercent) + (Log((dRIP_Text / 51.9787)) / 0.0136 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 38.08)) / 0.0134 * dFlowPercent) + (Log((dRIP_Text / 45.38)) / 0.0128 * dFlowPercent2)
 
-                            Case _300GPM To _350GPM - 0.0035
+                            Case _300GPM To _350GPM
                                 dFlowPercent = fGetInterpPercent(300, 350)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 39.032) / 3.3659 * dFlowPercent) + ((dRIP_Text - 67.3082) / 3.0325 * dFlowPercent2)
@@ -629,7 +631,7 @@ Public Class form1
                                 dDropR200 = (Log((dRIP_Text / 51.9787)) / 0.0136 * dFlowPercent) + (Log((dRIP_Text / 57.604)) / 0.0134 * dFlowPercent2)
                                 dDropR250 = (Log((dRIP_Text / 45.38)) / 0.0128 * dFlowPercent) + (Log((dRIP_Text / 53.712)) / 0.0122 * dFlowPercent2)
 
-                            Case _350GPM To _400GPM - 0.004
+                            Case _350GPM To _400GPM
                                 dFlowPercent = fGetInterpPercent(350, 400)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -642,7 +644,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text / 53.712)) / 0.0122 * dFlowPercent) + (Log((dRIP_Text / 51.774)) / 0.0134 * dFlowPercent2)
 
-                            Case _400GPM To _450GPM - 0.0045
+                            Case _400GPM To _450GPM
                                 dFlowPercent = fGetInterpPercent(400, 450)
                                 dFlowPercent2 = 1 - dFlowPercent
 
@@ -851,7 +853,7 @@ Public Class form1
                 End If
                 ' The raw box texts are logged, so the input columns hold values in whichever unit
                 ' was selected, next to the formatted results.
-                swCSV.Write(tbProjectName.Text.ToString + "," + tbFloorLocation.Text.ToString + "," + tbSIP.Text.ToString + "," + tbRIP.Text.ToString + "," + tbDSOP.Text.ToString + "," + tbDROP.Text.ToString + "," + tbFlowRate.Text.ToString + "," + cmbValveBodyStyle.Text.ToString + "," + lblSOPA.Text.ToString + "," + lblROPA.Text.ToString + "," + lblSOPB.Text.ToString + "," + lblROPB.Text.ToString + "," + lblSOPC.Text.ToString + "," + lblROPC.Text.ToString + "," + lblSOPD.Text.ToString + "," + lblROPD.Text.ToString + "," + lblSOPE.Text.ToString + "," + lblROPE.Text.ToString)
+                swCSV.Write(fCSVField(tbProjectName.Text.ToString) + "," + fCSVField(tbFloorLocation.Text.ToString) + "," + fCSVField(tbSIP.Text.ToString) + "," + fCSVField(tbRIP.Text.ToString) + "," + fCSVField(tbDSOP.Text.ToString) + "," + fCSVField(tbDROP.Text.ToString) + "," + fCSVField(tbFlowRate.Text.ToString) + "," + cmbValveBodyStyle.Text.ToString + "," + lblSOPA.Text.ToString + "," + lblROPA.Text.ToString + "," + lblSOPB.Text.ToString + "," + lblROPB.Text.ToString + "," + lblSOPC.Text.ToString + "," + lblROPC.Text.ToString + "," + lblSOPD.Text.ToString + "," + lblROPD.Text.ToString + "," + lblSOPE.Text.ToString + "," + lblROPE.Text.ToString)
                 swCSV.WriteLine()
                 swCSV.Close()
 
@@ -883,6 +885,17 @@ Public Class form1
             fGetInterpPercent = (dSecondVal - dFlowRate) / (dSecondVal - dFirstVal)
         End If
 
+    End Function
+
+    ''' <summary>
+    ''' Returns a box text as one CSV field. A text holding a comma or a quote is put in quotes,
+    ''' with each quote doubled, so it stays in its own column.
+    ''' </summary>
+    Private Function fCSVField(ByVal sText As String) As String
+        fCSVField = sText
+        If InStr(sText, ",") > 0 Or InStr(sText, """") > 0 Then
+            fCSVField = """" & Replace(sText, """", """""") & """"
+        End If
     End Function
 
     ''' <summary>
@@ -954,11 +967,11 @@ Public Class form1
 
             ToolTip1.SetToolTip(tbRIP, "Enter values between 6.8948 and 27.579 BARS")
             ToolTip1.SetToolTip(tbSIP, "Enter values between 6.8948 and 27.579 BARS")
-            ToolTip1.SetToolTip(tbFlowRate, "Enter values between 189 and 1892 LPM")
+            ToolTip1.SetToolTip(tbFlowRate, "Enter values between 190 and 1892 LPM")
 
             HelpProvider1.SetHelpString(tbRIP, "Enter values between 6.8948 and 27.579 BARS")
             HelpProvider1.SetHelpString(tbSIP, "Enter values between 6.8948 and 27.579 BARS")
-            HelpProvider1.SetHelpString(tbFlowRate, "Enter values between 189 and 1892 LPM")
+            HelpProvider1.SetHelpString(tbFlowRate, "Enter values between 190 and 1892 LPM")
         End If
 
 
@@ -1272,6 +1285,7 @@ Public Class form1
             m_ParagraphsToPrint.Remove(1)
             ' The style flags Bold = 1, Italic = 2 and Underline = 4 are separate bits, so adding
             ' them gives the same result as combining them with Or.
+            fnt.Dispose()
             fnt = New Font(the_info.Font, the_info.FontSize, _
                         IIf(the_info.Bold, FontStyle.Bold, 0) + _
                         IIf(the_info.Italics, FontStyle.Italic, 0) + _
@@ -1322,6 +1336,7 @@ Public Class form1
                 Exit While
             End If
         End While
+        fnt.Dispose()
 
 
         ' See if we need to print more.

@@ -102,6 +102,10 @@ Public Class CalculatorTests
         ' 12 bar is 174.045 PSI: (174.045 - 150) * 15 / 50 + 46.5 = 53.714 PSI = 3.703 bar.
         Assert.Equal("3.703", f.lblSOPA.Text)
         Assert.All(Results(f), Sub(r) Assert.Matches("^\d*\.\d{3}$", r))
+
+        ' 10.3421 bar and 378.54 LPM lie just below 150 PSI and 100 GPM.
+        Calculate(f, "10.3421", "7", "378.54")
+        Assert.DoesNotContain(".000", Results(f))
     End Sub
 
     <Theory>
@@ -110,7 +114,7 @@ Public Class CalculatorTests
     <InlineData(False, "200", "150", "40", "Flow Rate Value must be between 50 and 500 GPM")>
     <InlineData(True, "5", "8", "757", "SIP Value must be between 6.8948 and 27.579 BARS")>
     <InlineData(True, "12", "5", "757", "RIP Value must be between 6.8948 and 27.579 BARS")>
-    <InlineData(True, "12", "10", "100", "Flow Rate Value must be between 189 and 1892 LPM")>
+    <InlineData(True, "12", "10", "100", "Flow Rate Value must be between 190 and 1892 LPM")>
     <InlineData(False, "50", "50", "200", "There are multiple input errors." & vbCr & "Verify correct input data." & vbCr & "Mouse over each input for help with data input")>
     <InlineData(False, "200", "200", "200", "RIP Value must be less than the SIP value")>
     Public Sub Calculate_BadInput_ShowsItsMessageAndNoResults(ByVal metric As Boolean, ByVal sip As String, ByVal rip As String, ByVal flow As String, ByVal message As String)
