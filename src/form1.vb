@@ -96,7 +96,7 @@ Public Class form1
         End If
 
         ' The version shown here is also written into the CSV title line and the printed report.
-        lblVersion.Text = "Version: " & System.Windows.Forms.Application.ProductVersion.ToString
+        lblVersion.Text = "Version: " & System.Windows.Forms.Application.ProductVersion
         fClearResults()
 
 
@@ -291,7 +291,7 @@ Public Class form1
             ' The angle and right-angle bodies share one set of residual curves. The prefix test
             ' matches both of them, and it does not match "URFA-20S-2.5", which has its own curves
             ' below.
-            If cmbValveBodyStyle.Text.ToString.StartsWith("URFA-20-2.5") Or cmbValveBodyStyle.Text.ToString.StartsWith("URFA-25-2.5") Then
+            If cmbValveBodyStyle.Text.StartsWith("URFA-20-2.5") Or cmbValveBodyStyle.Text.StartsWith("URFA-25-2.5") Then
 
 
                 ' These cases match only when the flow equals a table flow exactly. Converted
@@ -834,10 +834,10 @@ Public Class form1
                 ' Dir returns an empty string when the file does not exist, so the title and
                 ' column header lines go only into a new file. An existing file is opened with
                 ' append set to True and just gets another row.
-                If Dir(tbLogFile.Text.ToString) = "" Then
-                    swCSV = New System.IO.StreamWriter(tbLogFile.Text.ToString, True)
+                If Dir(tbLogFile.Text) = "" Then
+                    swCSV = New System.IO.StreamWriter(tbLogFile.Text, True)
 
-                    swCSV.Write("URFA Valve Calculator - " & lblVersion.Text.ToString & " " & lblPartNumber.Text.ToString)
+                    swCSV.Write("URFA Valve Calculator - " & lblVersion.Text & " " & lblPartNumber.Text)
 
                     swCSV.WriteLine()
                     swCSV.Write("Copyright Melsarel Brass Mfg. Co. Inc. 2015")
@@ -846,14 +846,14 @@ Public Class form1
                     ' The header columns and the data row written below must stay in the same
                     ' order. The first columns come from the labels, so the unit shown in the
                     ' header follows the current unit choice.
-                    swCSV.Write("Project Name,Floor Location," + lblSIP.Text.ToString + "," + lblRIP.Text.ToString + "," + lblDesignSOP.Text.ToString + "," + lblDesingROP.Text.ToString + "," + lblFlowRate.Text.ToString + "," + lblValveBodyStyle.Text.ToString + ",Static Outlet Pressure A,Residual Outlet Pressure A,Static Outlet Pressure B,Residual Outlet Pressure B,Static Outlet Pressure C,Residual Outlet Pressure C,Static Outlet Pressure D,Residual Outlet Pressure D,Static Outlet Pressure E,Residual Outlet Pressure E")
+                    swCSV.Write("Project Name,Floor Location," + lblSIP.Text + "," + lblRIP.Text + "," + lblDesignSOP.Text + "," + lblDesingROP.Text + "," + lblFlowRate.Text + "," + lblValveBodyStyle.Text + ",Static Outlet Pressure A,Residual Outlet Pressure A,Static Outlet Pressure B,Residual Outlet Pressure B,Static Outlet Pressure C,Residual Outlet Pressure C,Static Outlet Pressure D,Residual Outlet Pressure D,Static Outlet Pressure E,Residual Outlet Pressure E")
                     swCSV.WriteLine()
                 Else
-                    swCSV = New System.IO.StreamWriter(tbLogFile.Text.ToString, True)
+                    swCSV = New System.IO.StreamWriter(tbLogFile.Text, True)
                 End If
                 ' The raw box texts are logged, so the input columns hold values in whichever unit
                 ' was selected, next to the formatted results.
-                swCSV.Write(fCSVField(tbProjectName.Text.ToString) + "," + fCSVField(tbFloorLocation.Text.ToString) + "," + fCSVField(tbSIP.Text.ToString) + "," + fCSVField(tbRIP.Text.ToString) + "," + fCSVField(tbDSOP.Text.ToString) + "," + fCSVField(tbDROP.Text.ToString) + "," + fCSVField(tbFlowRate.Text.ToString) + "," + cmbValveBodyStyle.Text.ToString + "," + lblSOPA.Text.ToString + "," + lblROPA.Text.ToString + "," + lblSOPB.Text.ToString + "," + lblROPB.Text.ToString + "," + lblSOPC.Text.ToString + "," + lblROPC.Text.ToString + "," + lblSOPD.Text.ToString + "," + lblROPD.Text.ToString + "," + lblSOPE.Text.ToString + "," + lblROPE.Text.ToString)
+                swCSV.Write(fCSVField(tbProjectName.Text) + "," + fCSVField(tbFloorLocation.Text) + "," + fCSVField(tbSIP.Text) + "," + fCSVField(tbRIP.Text) + "," + fCSVField(tbDSOP.Text) + "," + fCSVField(tbDROP.Text) + "," + fCSVField(tbFlowRate.Text) + "," + cmbValveBodyStyle.Text + "," + lblSOPA.Text + "," + lblROPA.Text + "," + lblSOPB.Text + "," + lblROPB.Text + "," + lblSOPC.Text + "," + lblROPC.Text + "," + lblSOPD.Text + "," + lblROPD.Text + "," + lblSOPE.Text + "," + lblROPE.Text)
                 swCSV.WriteLine()
                 swCSV.Close()
 
@@ -862,7 +862,7 @@ Public Class form1
         Catch ex As Exception
             ' Any failure during the calculation or the CSV write shows the error text and blanks
             ' every result, so a half-filled table is never left on screen.
-            MsgBox(Err.Description.ToString)
+            MsgBox(Err.Description)
             fClearResults()
 
         End Try
@@ -1092,48 +1092,48 @@ Public Class form1
         m_Paragraphs.Add(New ParagraphInfo("URFA Valve Calculator", "Arial", 22, True, True, False, False, CInt(5 * 50), False))
         m_Paragraphs.Add(New ParagraphInfo("Fire Fighting Equipment", "Arial", 12, False, False, False, True, 3, False))
 
-        m_Paragraphs.Add(New ParagraphInfo(lblVersion.Text.ToString & "    " & lblPartNumber.Text.ToString(), "Arial", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(lblVersion.Text & "    " & lblPartNumber.Text, "Arial", 12, False, False, False, False, CInt(5 * 50), True))
         m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
 
         m_Paragraphs.Add(New ParagraphInfo("Project Name:", "Times New Roman", 12, False, False, False, True, 0, False))
-        If tbProjectName.Text.ToString = "" Then
+        If tbProjectName.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbProjectName.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbProjectName.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
         End If
 
         m_Paragraphs.Add(New ParagraphInfo("Floor Location:", "Times New Roman", 12, False, False, False, True, 0, False))
-        If tbFloorLocation.Text.ToString = "" Then
+        If tbFloorLocation.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbFloorLocation.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbFloorLocation.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
         End If
 
 
-        m_Paragraphs.Add(New ParagraphInfo(lblSIP.Text.ToString, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbSIP.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(lblSIP.Text, "Times New Roman", 12, False, False, False, True, 0, False))
+        m_Paragraphs.Add(New ParagraphInfo(tbSIP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
 
-        m_Paragraphs.Add(New ParagraphInfo(lblRIP.Text.ToString, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbRIP.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(lblRIP.Text, "Times New Roman", 12, False, False, False, True, 0, False))
+        m_Paragraphs.Add(New ParagraphInfo(tbRIP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
 
         m_Paragraphs.Add(New ParagraphInfo("Design Static Outlet Pressure", "Times New Roman", 12, False, False, False, True, 0, False))
-        If tbDSOP.Text.ToString = "" Then
+        If tbDSOP.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbDSOP.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbDSOP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
         End If
         m_Paragraphs.Add(New ParagraphInfo("Design Residual Outlet Pressure", "Times New Roman", 12, False, False, False, True, 0, False))
-        If tbDROP.Text.ToString = "" Then
+        If tbDROP.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbDROP.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbDROP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
         End If
 
-        m_Paragraphs.Add(New ParagraphInfo(lblFlowRate.Text.ToString, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbFlowRate.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(lblFlowRate.Text, "Times New Roman", 12, False, False, False, True, 0, False))
+        m_Paragraphs.Add(New ParagraphInfo(tbFlowRate.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
 
         m_Paragraphs.Add(New ParagraphInfo("Valve Body Style *", "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(cmbValveBodyStyle.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(cmbValveBodyStyle.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
 
 
         m_Paragraphs.Add(New ParagraphInfo("_____________________________________________________", "Times New Roman", 16, False, False, False, False, 0, False))
@@ -1152,26 +1152,26 @@ Public Class form1
         m_Paragraphs.Add(New ParagraphInfo("A", "Times New Roman", 12, False, False, False, True, CInt((100 - Len("A")) / 2), False))
         ' Result values are centered on x = 300 and x = 550 by the same 12-unit-per-character
         ' estimate. Example: "54.00" gives 300 - 30 = 270.
-        m_Paragraphs.Add(New ParagraphInfo(lblSOPA.Text.ToString, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPA.Text.ToString) * 12) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblROPA.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPA.Text.ToString) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblSOPA.Text, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPA.Text) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblROPA.Text, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPA.Text) * 12) / 2), False))
 
         m_Paragraphs.Add(New ParagraphInfo("B", "Times New Roman", 12, False, False, False, True, CInt((100 - Len("B")) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblSOPB.Text.ToString, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPB.Text.ToString) * 12) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblROPB.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPB.Text.ToString) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblSOPB.Text, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPB.Text) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblROPB.Text, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPB.Text) * 12) / 2), False))
 
         m_Paragraphs.Add(New ParagraphInfo("C", "Times New Roman", 12, False, False, False, True, CInt((100 - Len("C")) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblSOPC.Text.ToString, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPC.Text.ToString) * 12) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblROPC.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPC.Text.ToString) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblSOPC.Text, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPC.Text) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblROPC.Text, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPC.Text) * 12) / 2), False))
 
 
         m_Paragraphs.Add(New ParagraphInfo("D", "Times New Roman", 12, False, False, False, True, CInt((100 - Len("D")) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblSOPD.Text.ToString, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPD.Text.ToString) * 12) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblROPD.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPD.Text.ToString) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblSOPD.Text, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPD.Text) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblROPD.Text, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPD.Text) * 12) / 2), False))
 
 
         m_Paragraphs.Add(New ParagraphInfo("E", "Times New Roman", 12, False, False, False, True, CInt((100 - Len("E")) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblSOPE.Text.ToString, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPE.Text.ToString) * 12) / 2), False))
-        m_Paragraphs.Add(New ParagraphInfo(lblROPE.Text.ToString, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPE.Text.ToString) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblSOPE.Text, "Times New Roman", 12, False, False, False, True, CInt(6 * 50 - (Len(lblSOPE.Text) * 12) / 2), False))
+        m_Paragraphs.Add(New ParagraphInfo(lblROPE.Text, "Times New Roman", 12, False, False, False, False, CInt(11 * 50 - (Len(lblROPE.Text) * 12) / 2), False))
 
 
         bShowDialog = True
