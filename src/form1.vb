@@ -1072,10 +1072,8 @@ Public Class form1
     ''' </summary>
     Private Sub PrintResults()
 
-        Dim PrintDialog As New Form
-        PrintDialog = frmPrintDialog
-        Dim PreviewResults As New PrintPreviewControl
-        PreviewResults = frmPrintDialog.PrintPreviewControl1
+        Dim PrintDialog As Form = frmPrintDialog
+        Dim PreviewResults As PrintPreviewControl = frmPrintDialog.PrintPreviewControl1
         bShowDialog = False
 
         Me.m_PrintDocument.Dispose()
@@ -1089,55 +1087,55 @@ Public Class form1
         m_Paragraphs.Add(New ParagraphInfo("Melsarel Brass", "Garamound", 22, False, False, True, True, 0, False))
         ' Offsets are in the page's hundredths of an inch, so 5 * 50 = 250 puts the value column
         ' 2.5 inches from the left margin.
-        m_Paragraphs.Add(New ParagraphInfo("URFA Valve Calculator", "Arial", 22, True, True, False, False, CInt(5 * 50), False))
+        m_Paragraphs.Add(New ParagraphInfo("URFA Valve Calculator", "Arial", 22, True, True, False, False, 5 * 50, False))
         m_Paragraphs.Add(New ParagraphInfo("Fire Fighting Equipment", "Arial", 12, False, False, False, True, 3, False))
 
-        m_Paragraphs.Add(New ParagraphInfo(lblVersion.Text & "    " & lblPartNumber.Text, "Arial", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(lblVersion.Text & "    " & lblPartNumber.Text, "Arial", 12, False, False, False, False, 5 * 50, True))
         m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
 
         m_Paragraphs.Add(New ParagraphInfo("Project Name:", "Times New Roman", 12, False, False, False, True, 0, False))
         If tbProjectName.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbProjectName.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbProjectName.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
         End If
 
         m_Paragraphs.Add(New ParagraphInfo("Floor Location:", "Times New Roman", 12, False, False, False, True, 0, False))
         If tbFloorLocation.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbFloorLocation.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbFloorLocation.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
         End If
 
 
         m_Paragraphs.Add(New ParagraphInfo(lblSIP.Text, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbSIP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(tbSIP.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
 
         m_Paragraphs.Add(New ParagraphInfo(lblRIP.Text, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbRIP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(tbRIP.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
 
         m_Paragraphs.Add(New ParagraphInfo("Design Static Outlet Pressure", "Times New Roman", 12, False, False, False, True, 0, False))
         If tbDSOP.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbDSOP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbDSOP.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
         End If
         m_Paragraphs.Add(New ParagraphInfo("Design Residual Outlet Pressure", "Times New Roman", 12, False, False, False, True, 0, False))
         If tbDROP.Text = "" Then
             m_Paragraphs.Add(New ParagraphInfo(" ", "Arial", 12, False, False, False, False, 0, True))
         Else
-            m_Paragraphs.Add(New ParagraphInfo(tbDROP.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+            m_Paragraphs.Add(New ParagraphInfo(tbDROP.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
         End If
 
         m_Paragraphs.Add(New ParagraphInfo(lblFlowRate.Text, "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(tbFlowRate.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(tbFlowRate.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
 
         m_Paragraphs.Add(New ParagraphInfo("Valve Body Style *", "Times New Roman", 12, False, False, False, True, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo(cmbValveBodyStyle.Text, "Times New Roman", 12, False, False, False, False, CInt(5 * 50), True))
+        m_Paragraphs.Add(New ParagraphInfo(cmbValveBodyStyle.Text, "Times New Roman", 12, False, False, False, False, 5 * 50, True))
 
 
         m_Paragraphs.Add(New ParagraphInfo("_____________________________________________________", "Times New Roman", 16, False, False, False, False, 0, False))
-        m_Paragraphs.Add(New ParagraphInfo("RESULTS", "Times New Roman", 12, False, False, False, True, (5 * 50), False))
+        m_Paragraphs.Add(New ParagraphInfo("RESULTS", "Times New Roman", 12, False, False, False, True, 5 * 50, False))
         m_Paragraphs.Add(New ParagraphInfo("_____________________________________________________", "Times New Roman", 16, False, False, False, False, 0, False))
 
 
@@ -1393,9 +1391,7 @@ Public Class form1
             OpenFileDialog1.CheckPathExists = True
 
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim myFilename As String = OpenFileDialog1.FileName
-
-                tbLogFile.Text = myFilename
+                tbLogFile.Text = OpenFileDialog1.FileName
                 tbLogFile.Visible = True
                 lblLogFile.Visible = True
 
