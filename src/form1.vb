@@ -161,7 +161,7 @@ Public Class form1
 
             ' An empty flow box is not flagged. The flow then reads as 0, no flow case below
             ' matches, and the residual results keep their default of zero.
-            If (dFlowRate < 50 Or dFlowRate > 500) And tbFlowRate.Text <> "" Then
+            If (dFlowRate < _50GPM Or dFlowRate > _500GPM) And tbFlowRate.Text <> "" Then
                 bFlowRate_Error = True
                 iErrorCount = iErrorCount + 5
             End If
@@ -388,7 +388,7 @@ Public Class form1
                             ' such as 378.54 LPM = 99.9997 GPM, still gets a band. An exact table
                             ' flow has already been caught by the cases above.
                             Case _50GPM To _100GPM
-                                dFlowPercent = fGetInterpPercent(50, 100)
+                                dFlowPercent = fGetInterpPercent(_50GPM, _100GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 8.7067) / 3.4242 * dFlowPercent) + ((dRIP_Text - 6.6161) / 3.4471 * dFlowPercent2)
@@ -399,7 +399,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 26.816) / 0.0135 * dFlowPercent) + (Log((dRIP_Text) / 28.438) / 0.0136 * dFlowPercent2)
 
                             Case _100GPM To _150GPM
-                                dFlowPercent = fGetInterpPercent(100, 150)
+                                dFlowPercent = fGetInterpPercent(_100GPM, _150GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 6.6161) / 3.4471 * dFlowPercent) + ((dRIP_Text - 5.7667) / 3.4439 * dFlowPercent2)
@@ -410,7 +410,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 28.438) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 30.284) / 0.0136 * dFlowPercent2)
 
                             Case _150GPM To _200GPM
-                                dFlowPercent = fGetInterpPercent(150, 200)
+                                dFlowPercent = fGetInterpPercent(_150GPM, _200GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 5.7667) / 3.4439 * dFlowPercent) + ((dRIP_Text - 21.019) / 3.4353 * dFlowPercent2)
@@ -422,7 +422,7 @@ Public Class form1
 
 
                             Case _200GPM To _250GPM
-                                dFlowPercent = fGetInterpPercent(200, 250)
+                                dFlowPercent = fGetInterpPercent(_200GPM, _250GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 21.019) / 3.4353 * dFlowPercent) + ((dRIP_Text - 36.547) / 3.4195 * dFlowPercent2)
@@ -434,7 +434,7 @@ Public Class form1
 
 
                             Case _250GPM To _300GPM
-                                dFlowPercent = fGetInterpPercent(250, 300)
+                                dFlowPercent = fGetInterpPercent(_250GPM, _300GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 36.547) / 3.4195 * dFlowPercent) + ((dRIP_Text - 60.036) / 3.211 * dFlowPercent2)
@@ -445,7 +445,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 37.576) / 0.0136 * dFlowPercent) + (Log((dRIP_Text) / 46.255) / 0.0126 * dFlowPercent2)
 
                             Case _300GPM To _350GPM
-                                dFlowPercent = fGetInterpPercent(300, 350)
+                                dFlowPercent = fGetInterpPercent(_300GPM, _350GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 60.036) / 3.211 * dFlowPercent) + ((dRIP_Text - 83.811) / 2.9724 * dFlowPercent2)
@@ -456,7 +456,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 46.255) / 0.0126 * dFlowPercent) + (Log((dRIP_Text) / 55.599) / 0.0117 * dFlowPercent2)
 
                             Case _350GPM To _400GPM
-                                dFlowPercent = fGetInterpPercent(350, 400)
+                                dFlowPercent = fGetInterpPercent(_350GPM, _400GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 83.811) / 2.9724 * dFlowPercent) + ((dRIP_Text - 100) / 3.2258 * dFlowPercent2)
@@ -468,7 +468,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text) / 55.599) / 0.0117 * dFlowPercent) + (Log((dRIP_Text) / 61.046) / 0.012 * dFlowPercent2)
 
                             Case _400GPM To _450GPM
-                                dFlowPercent = fGetInterpPercent(400, 450)
+                                dFlowPercent = fGetInterpPercent(_400GPM, _450GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
                                 dDropR50 = ((dRIP_Text - 100) / 3.2258 * dFlowPercent) + ((dRIP_Text - 137.5) / 3.125 * dFlowPercent2)
@@ -479,7 +479,7 @@ Public Class form1
 
                                 dDropR250 = (Log((dRIP_Text) / 61.046) / 0.012 * dFlowPercent) + (Log((dRIP_Text) / 81.093) / 0.0099 * dFlowPercent2)
                             Case _450GPM To _500GPM
-                                dFlowPercent = fGetInterpPercent(450, 500)
+                                dFlowPercent = fGetInterpPercent(_450GPM, _500GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
 
@@ -577,7 +577,7 @@ Public Class form1
                     Case Else
                         Select Case dFlowRate
                             Case _50GPM To _100GPM
-                                dFlowPercent = fGetInterpPercent(50, 100)
+                                dFlowPercent = fGetInterpPercent(_50GPM, _100GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 5.633) / 3.4366 * dFlowPercent) + ((dRIP_Text - 7.806) / 3.4891 * dFlowPercent2)
                                 dDropR100 = ((dRIP_Text + 33.463) / 3.1128 * dFlowPercent) + ((dRIP_Text + 28.693) / 3.1457 * dFlowPercent2)
@@ -586,7 +586,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 25.379)) / 0.0142 * dFlowPercent) + (Log((dRIP_Text / 28.504)) / 0.0137 * dFlowPercent2)
 
                             Case _100GPM To _150GPM
-                                dFlowPercent = fGetInterpPercent(100, 150)
+                                dFlowPercent = fGetInterpPercent(_100GPM, _150GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 7.806) / 3.4891 * dFlowPercent) + ((dRIP_Text - 10.156) / 3.5414 * dFlowPercent2)
                                 dDropR100 = ((dRIP_Text + 28.693) / 3.1457 * dFlowPercent) + ((dRIP_Text + 23.451) / 3.174 * dFlowPercent2)
@@ -595,7 +595,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 28.504)) / 0.0137 * dFlowPercent) + (Log((dRIP_Text / 31.799)) / 0.0133 * dFlowPercent2)
 
                             Case _150GPM To _200GPM
-                                dFlowPercent = fGetInterpPercent(150, 200)
+                                dFlowPercent = fGetInterpPercent(_150GPM, _200GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 10.156) / 3.5414 * dFlowPercent) + ((dRIP_Text - 14.651) / 3.544 * dFlowPercent2)
                                 dDropR100 = ((dRIP_Text + 23.451) / 3.174 * dFlowPercent) + ((dRIP_Text + 3.3762) / 3.0219 * dFlowPercent2)
@@ -604,7 +604,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 31.799)) / 0.0133 * dFlowPercent) + (Log((dRIP_Text / 34.771)) / 0.0134 * dFlowPercent2)
 
                             Case _200GPM To _250GPM
-                                dFlowPercent = fGetInterpPercent(200, 250)
+                                dFlowPercent = fGetInterpPercent(_200GPM, _250GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 14.651) / 3.544 * dFlowPercent) + ((dRIP_Text - 20.045) / 3.5285 * dFlowPercent2)
                                 dDropR100 = ((dRIP_Text + 3.3762) / 3.0219 * dFlowPercent) + ((dRIP_Text - 15.174) / 2.8789 * dFlowPercent2)
@@ -613,7 +613,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 34.771)) / 0.0134 * dFlowPercent) + (Log((dRIP_Text / 38.08)) / 0.0134 * dFlowPercent2)
 
                             Case _250GPM To _300GPM
-                                dFlowPercent = fGetInterpPercent(250, 300)
+                                dFlowPercent = fGetInterpPercent(_250GPM, _300GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 20.045) / 3.5285 * dFlowPercent) + ((dRIP_Text - 39.032) / 3.3659 * dFlowPercent2)
 
@@ -623,7 +623,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 38.08)) / 0.0134 * dFlowPercent) + (Log((dRIP_Text / 45.38)) / 0.0128 * dFlowPercent2)
 
                             Case _300GPM To _350GPM
-                                dFlowPercent = fGetInterpPercent(300, 350)
+                                dFlowPercent = fGetInterpPercent(_300GPM, _350GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
                                 dDropR50 = ((dRIP_Text - 39.032) / 3.3659 * dFlowPercent) + ((dRIP_Text - 67.3082) / 3.0325 * dFlowPercent2)
                                 dDropR100 = ((dRIP_Text - 23.831) / 2.9997 * dFlowPercent) + ((dRIP_Text - 51.295) / 2.7903 * dFlowPercent2)
@@ -632,7 +632,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 45.38)) / 0.0128 * dFlowPercent) + (Log((dRIP_Text / 53.712)) / 0.0122 * dFlowPercent2)
 
                             Case _350GPM To _400GPM
-                                dFlowPercent = fGetInterpPercent(350, 400)
+                                dFlowPercent = fGetInterpPercent(_350GPM, _400GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
 
@@ -645,7 +645,7 @@ Public Class form1
                                 dDropR250 = (Log((dRIP_Text / 53.712)) / 0.0122 * dFlowPercent) + (Log((dRIP_Text / 51.774)) / 0.0134 * dFlowPercent2)
 
                             Case _400GPM To _450GPM
-                                dFlowPercent = fGetInterpPercent(400, 450)
+                                dFlowPercent = fGetInterpPercent(_400GPM, _450GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
 
@@ -659,7 +659,7 @@ Public Class form1
 
 
                             Case _450GPM To _500GPM
-                                dFlowPercent = fGetInterpPercent(450, 500)
+                                dFlowPercent = fGetInterpPercent(_450GPM, _500GPM)
                                 dFlowPercent2 = 1 - dFlowPercent
 
 
@@ -773,7 +773,7 @@ Public Class form1
 
             ' This runs after all the labels are filled, so it overwrites both numbers and NFPA
             ' messages. dRIP_Text and dFlowRate are in PSI and GPM here even in metric mode.
-            If dFlowRate > 350 And dFlowRate <= 400 Then
+            If dFlowRate > _350GPM And dFlowRate <= _400GPM Then
                 If dRIP_Text < 150 Then
                     lblSOPA.Text = "NOT AVAILABLE"
                     lblROPA.Text = "NOT AVAILABLE"
@@ -791,7 +791,7 @@ Public Class form1
 
             ' Above 400 GPM a residual pressure under 150 PSI blocks every setting. From 150 up to
             ' just under 200 PSI it blocks only A to C, and D and E keep their values.
-            If dFlowRate > 400 Then
+            If dFlowRate > _400GPM Then
                 If dRIP_Text < 150 Then
                     lblSOPA.Text = "NOT AVAILABLE"
                     lblROPA.Text = "NOT AVAILABLE"
