@@ -1084,7 +1084,7 @@ Public Class form1
         m_Paragraphs = New Collection
 
         ' Leave the first one separate for the report name
-        m_Paragraphs.Add(New ParagraphInfo("Melsarel Brass", "Garamound", 22, False, False, True, True, 0, False))
+        m_Paragraphs.Add(New ParagraphInfo("Melsarel Brass", "Garamond", 22, False, False, True, True, 0, False))
         ' Offsets are in the page's hundredths of an inch, so 5 * 50 = 250 puts the value column
         ' 2.5 inches from the left margin.
         m_Paragraphs.Add(New ParagraphInfo("URFA Valve Calculator", "Arial", 22, True, True, False, False, 5 * 50, False))
